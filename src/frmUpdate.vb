@@ -33,7 +33,7 @@ Public Class frmUpdate
         gbDontWarnAboutUpdateAgain = False
         ' Any other language keeps the designer text, which has no version number.
         Select Case giLanguage
-            Case Language.ENGLISH, Language.GERMAN, Language.NETHERLANDS
+            Case Language.ENGLISH_US To Language.ENGLISH_INDIA, Language.GERMAN, Language.DUTCH
                 btnNo.Text = "No"
                 btnYes.Text = "Yes"
                 ckDontWarnAgain.Text = "Don't show this message again"
