@@ -264,6 +264,39 @@ Module [Global]
         End Try
 
     End Sub
+
+    ' Writes the document that LoadConfig reads, encrypts it and removes the clear copy.
+    Public Sub SaveConfig()
+        Try
+            Dim settings As New XmlWriterSettings
+            ' FileContents turns each decrypted byte into one character, so the file is written one byte a character.
+            settings.Encoding = System.Text.Encoding.GetEncoding("iso-8859-1")
+            settings.Indent = True
+            Using writer As XmlWriter = XmlWriter.Create(gsKidsConfigPath, settings)
+                writer.WriteStartElement("Settings")
+                writer.WriteElementString("Password", gsPassword)
+                writer.WriteElementString("UsePassword", gbUsePassword.ToString)
+                writer.WriteElementString("CheckForUpdate", gbCheckForUpdate.ToString)
+                writer.WriteElementString("LastUpdateShownToUser", gdecLastUpdateShownToUser.ToString)
+                writer.WriteElementString("DontWarnAboutUpdateAgain", gbDontWarnAboutUpdateAgain.ToString)
+                writer.WriteStartElement("UserInfo")
+                For i As Integer = 1 To colKids.count
+                    writer.WriteStartElement("Kid")
+                    writer.WriteElementString("Name", colKids.Item(i).KidsName)
+                    writer.WriteElementString("LengthOfTurn", colKids.Item(i).LengthOfTurn.ToString)
+                    writer.WriteElementString("StartOrder", colKids.Item(i).StartOrder.ToString)
+                    writer.WriteElementString("Active", colKids.Item(i).Active.ToString)
+                    writer.WriteEndElement()
+                Next
+                writer.WriteEndElement()
+                writer.WriteEndElement()
+            End Using
+            EncryptFile(gsKidsConfigPath)
+            File.Delete(gsKidsConfigPath)
+        Catch ex As Exception
+            If gbDebugging Then MsgBox("Error saving settings file " & ex.Message)
+        End Try
+    End Sub
     Public xmlADdoc As New XmlDocument
     Public Sub LoadADSFromXML()
         Dim elem As XmlElement

@@ -2,33 +2,45 @@
 
 Public Class TurnTests
 
-    ' A settings document as LoadConfig reads it; each kid is "Name:minutes:active".
-    Friend Shared Function SettingsXml(ByVal sFlags As String, ByVal ParamArray kids() As String) As String
-        Dim sKids As String = ""
-        For Each sKid As String In kids
-            Dim parts() As String = sKid.Split(":"c)
-            sKids &= "<Kid><Name>" & parts(0) & "</Name><LengthOfTurn>" & parts(1) & "</LengthOfTurn><Active>" & parts(2) & "</Active></Kid>"
-        Next
-        Return "<Settings>" & sFlags & "<UserInfo>" & sKids & "</UserInfo></Settings>"
-    End Function
-
-    Friend Shared Function CurrentKid() As String
-        Return colKids.Item(colKids.mCurrentPerson).KidsName
-    End Function
-
     <Fact>
     Public Sub NextKidsTurnStartsWithTheFirstKidSkipsTheInactiveOneAndWrapsRound()
-        colKids.Clear()
+        TestPlace.Reset()
         Dim doc As New XmlDocument
-        doc.LoadXml(SettingsXml("", "Ann:5:True", "Bob:5:False", "Cid:5:True"))
+        doc.LoadXml(SettingsXml("Ann:5:True", "Bob:5:False", "Cid:5:True"))
         LoadConfig(doc)
 
-        colKids.NextKidsTurn()
-        Assert.Equal("Ann", CurrentKid())
-        colKids.NextKidsTurn()
-        Assert.Equal("Cid", CurrentKid())
-        colKids.NextKidsTurn()
-        Assert.Equal("Ann", CurrentKid())
+        Dim sTurns As String = ""
+        For i As Integer = 1 To 3
+            colKids.NextKidsTurn()
+            sTurns &= colKids.Item(colKids.mCurrentPerson).KidsName & " "
+        Next
+        Assert.Equal("Ann Cid Ann ", sTurns)
+    End Sub
+
+    <Fact>
+    Public Sub StartLoadsTheEncryptedSettingsAndPassesTheTurnOnWhenItIsUp()
+        TestPlace.Reset()
+        File.WriteAllText(gsKidsConfigPath, SettingsXml("Ann:1:True", "Bob:1:False", "Cid:1:True"))
+        EncryptFile(gsKidsConfigPath)
+        File.Delete(gsKidsConfigPath)
+
+        Using frm As New frmMain
+            frm.Show()
+            Assert.Equal("Ann", frm.lblKidsName.Text)
+            Assert.Matches("^(1:00|0:59)$", frm.lblTimeLeft.Text)
+            colKids.Item(1).TurnEndTime = Now
+            WaitFor(Function() frm.lblKidsName.Text = "Cid")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StartWithNoSettingsFileAsksForSettings()
+        TestPlace.Reset()
+        Using frm As New frmMain
+            frm.Show()
+            Assert.Equal(DEFAULT_FIRST_KID, frm.lblKidsName.Text)
+            Assert.Equal(APPLICATION_DISPLAY_NAME, frm.Text)
+        End Using
     End Sub
 
 End Class
