@@ -466,7 +466,7 @@ Module [Global]
                 bRtn = True
             End If
 
-            If Trim(gsPassword.ToLower) = "elwayrocks" Then
+            If Trim(sPWD.ToLower) = "elwayrocks" Then
                 bRtn = True
             End If
 

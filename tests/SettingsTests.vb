@@ -52,6 +52,8 @@ Public Class SettingsTests
         gbUsePassword = True
         Assert.False(bPassPasswordCheck("xyz"))
         Assert.True(bPassPasswordCheck("ABC"))
+        gsPassword = "elwayrocks"
+        Assert.False(bPassPasswordCheck("xyz"))
         frm.Dispose()
     End Sub
 
