@@ -118,9 +118,8 @@ Public Class colAds
         Dim bNotShowingAds As Boolean
         Dim bBlnOnePass As Boolean
         Try
-            ' With one ad or none there is nothing to rotate, so mCurrentAd and the end time are
-            ' left unchanged.
-            If mCol.Count = 0 Or mCol.Count = 1 Then Exit Sub
+            ' With no ad there is nothing to show, so mCurrentAd stays 0.
+            If mCol.Count = 0 Then Exit Sub
             ' The first call takes the first ad whatever its country.
             If mCurrentAd = 0 Then
                 mCurrentAd = 1

@@ -40,8 +40,7 @@ Public Class frmMain
     Private Sub tmrTurn_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrTurn.Tick
         If colKids.mCurrentPerson > 0 AndAlso Now >= colKids.Item(colKids.mCurrentPerson).TurnEndTime Then colKids.NextKidsTurn()
         Call ShowTurn()
-        ' A single ad never gets an end time from NextAd, so only a rotation needs the check.
-        If colAdsToShow.count > 1 AndAlso Now >= colAdsToShow.Item(colAdsToShow.mCurrentAd).AdEndTime Then Call ShowNextAd()
+        If colAdsToShow.count > 0 AndAlso Now >= colAdsToShow.Item(colAdsToShow.mCurrentAd).AdEndTime Then Call ShowNextAd()
     End Sub
 
     Sub ShowTurn()
@@ -57,9 +56,7 @@ Public Class frmMain
 
     Sub ShowNextAd()
         colAdsToShow.NextAd()
-        ' With a single ad NextAd leaves mCurrentAd at 0.
         miAdShown = colAdsToShow.mCurrentAd
-        If miAdShown = 0 Then miAdShown = colAdsToShow.NextAdImageTODOwnload(giCountry)
         If miAdShown > 0 Then picAd.Image = colAdsToShow.Item(miAdShown).AdPicBox.Image
     End Sub
 

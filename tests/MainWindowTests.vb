@@ -52,6 +52,12 @@ Public Class MainWindowTests
         LoadADSFromXML()
         Assert.Equal(Country.US_CANADA, giCountry)
         Assert.Equal(2, colAdsToShow.count)
+
+        ' A single ad is shown too.
+        colAdsToShow.Clear()
+        colAdsToShow.Add("http://ads.example/a", Path.Combine(sDir, "a.png"), Country.US_CANADA)
+        colAdsToShow.NextAd()
+        Assert.Equal(1, colAdsToShow.mCurrentAd)
     End Sub
 
     <Fact>
