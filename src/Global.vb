@@ -181,17 +181,14 @@ Module [Global]
                 Decryptor.Write(txtBytes, 0, iNumBytesRead)
                 iTotBytesRead += iNumBytesRead
             Loop
+            fReader.Close()
             Decryptor.Close()
             ' This reads the memory stream to a byte array
             ms.Flush()
             Dim RtnString As New System.Text.StringBuilder()
             Dim FileContent As Byte() = ms.ToArray()
-            For ix As Integer = 0 To FileContent.Length - 1 Step 1
-                Dim AscVar As Byte = FileContent(ix)
-                RtnString.Append(Convert.ToChar(AscVar))
-            Next
+            RtnString.Append(New StreamReader(New MemoryStream(FileContent)).ReadToEnd())
             FileContents = RtnString.ToString()
-            fReader.Close()
         Else
             Dim sr As New StreamReader(FileName)
             FileContents = sr.ReadToEnd()
@@ -269,8 +266,6 @@ Module [Global]
     Public Sub SaveConfig()
         Try
             Dim settings As New XmlWriterSettings
-            ' FileContents turns each decrypted byte into one character, so the file is written one byte a character.
-            settings.Encoding = System.Text.Encoding.GetEncoding("iso-8859-1")
             settings.Indent = True
             Using writer As XmlWriter = XmlWriter.Create(gsKidsConfigPath, settings)
                 writer.WriteStartElement("Settings")

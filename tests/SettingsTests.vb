@@ -7,7 +7,7 @@ Public Class SettingsTests
             frm.Show()
             frm.btnSettings.PerformClick()
             Assert.Equal(APP_SETTINGS_HEIGHT, frm.Height)
-            For Each sKid As String In {"Ann:5", "Bob:1", "Cid:1"}
+            For Each sKid As String In {"Ann:5", "Bob:1", "Zoë:1"}
                 frm.txtName.Text = sKid.Split(":"c)(0)
                 frm.nudMinutes.Value = CInt(sKid.Split(":"c)(1))
                 frm.btnAdd.PerformClick()
@@ -32,7 +32,7 @@ Public Class SettingsTests
         Using frm As New frmMain
             frm.Show()
         End Using
-        Assert.Equal("Ann Cid Bob(off)", KidNames())
+        Assert.Equal("Ann Zoë Bob(off)", KidNames())
         Assert.Equal(5, colKids.Item(1).LengthOfTurn)
         Assert.Equal("abc", gsPassword)
         Assert.True(gbUsePassword)

@@ -20,7 +20,7 @@ Public Class TurnTests
     <Fact>
     Public Sub StartLoadsTheEncryptedSettingsAndPassesTheTurnOnWhenItIsUp()
         TestPlace.Reset()
-        File.WriteAllText(gsKidsConfigPath, SettingsXml("Ann:1:True", "Bob:1:False", "Cid:1:True"))
+        File.WriteAllText(gsKidsConfigPath, SettingsXml("Ann:1:True", "Bob:1:False", "Zoë:1:True"))
         EncryptFile(gsKidsConfigPath)
         File.Delete(gsKidsConfigPath)
 
@@ -29,7 +29,7 @@ Public Class TurnTests
             Assert.Equal("Ann", frm.lblKidsName.Text)
             Assert.Matches("^(1:00|0:59)$", frm.lblTimeLeft.Text)
             colKids.Item(1).TurnEndTime = Now
-            WaitFor(Function() frm.lblKidsName.Text = "Cid")
+            WaitFor(Function() frm.lblKidsName.Text = "Zoë")
         End Using
     End Sub
 
