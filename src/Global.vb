@@ -636,6 +636,7 @@ Module [Global]
         Dim elem As XmlElement
         Dim dcurrentversion As Decimal
         Dim dDownloadVersion As Decimal
+        Dim sDownloadVersion As String = ""
 
         Try
             elem = doc.SelectSingleNode("app")
@@ -644,15 +645,15 @@ Module [Global]
             End If
 
             If Not elem Is Nothing Then
-                gsDownloadCurrentVersion = GetElementString(elem, "version", "")
+                sDownloadVersion = GetElementString(elem, "version", "")
             End If
             ' Does the version number exist in the VERSION file
             ' and is it different than the application version.
-            If Len(Trim(gsDownloadCurrentVersion)) > 0 Then
+            If Len(Trim(sDownloadVersion)) > 0 Then
 
                 Dim sVersion() As String = Application.ProductVersion.Split(".")
-                dcurrentversion = CDec(sVersion(0).ToString & "." & sVersion(1).ToString)
-                dDownloadVersion = CDec(gsDownloadCurrentVersion)
+                dcurrentversion = CDec(Val(sVersion(0).ToString & "." & sVersion(1).ToString))
+                dDownloadVersion = CDec(Val(sDownloadVersion))
                 If dcurrentversion < dDownloadVersion Then
                     If Not gbDontWarnAboutUpdateAgain Or Not gdecLastUpdateShownToUser >= dDownloadVersion Then
                         'Don't' show it again (unless it is a new version)
