@@ -56,7 +56,7 @@ Public Class frmPassword
                     e.SuppressKeyPress = True
                 End If
             Case Asc("A") To Asc("Z") 'Allow uppercase A to Z
-            Case Asc("a") To Asc("z") 'Allow lowercase A to Z
+            Case Keys.NumPad0 To Keys.NumPad9 'Allow the number pad's 0 to 9
             Case 8 'back space
             Case 46 'Del
             Case 16 'shift
