@@ -156,23 +156,23 @@ Public Class colAds
     ''' <summary>
     ''' Returns the 1-based index of the first ad for iCountry, or 0 when none matches.
     ''' </summary>
-    Public Function NextAdImageTODOwnload(ByVal iCountry As Integer) As Integer
+    Public Function NextAdImageToDownload(ByVal iCountry As Integer) As Integer
         Try
             Dim obj As AD
             Dim i As Integer
             Dim iCount As Integer
-            NextAdImageTODOwnload = 0
+            NextAdImageToDownload = 0
             If mCol.Count = 0 Then Exit Function
             iCount = mCol.Count
             For i = 1 To iCount
                 obj = mCol.Item(i)
                 If obj.Country = iCountry Then
-                    NextAdImageTODOwnload = i
+                    NextAdImageToDownload = i
                     Exit For
                 End If
             Next
-            Console.WriteLine("Next ad to show is : " & NextAdImageTODOwnload)
-            Console.WriteLine("Next ad image URL : " & mCol.Item(NextAdImageTODOwnload).IMGURL)
+            Console.WriteLine("Next ad to show is : " & NextAdImageToDownload)
+            Console.WriteLine("Next ad image URL : " & mCol.Item(NextAdImageToDownload).IMGURL)
         Catch ex As Exception
             If gbDebugging Then MsgBox("Error in NextAdImage to download : " & ex.Message)
         End Try
