@@ -295,7 +295,7 @@ Module [Global]
     Public xmlADdoc As New XmlDocument
     Public Sub LoadADSFromXML()
         Dim elem As XmlElement
-        Dim kidNode As XmlElement
+        Dim adNode As XmlElement
         Dim bFoundCountryPriority As Boolean = False
         Try
             elem = xmlADdoc.SelectSingleNode("Ads")
@@ -305,27 +305,27 @@ Module [Global]
             ' Set our priority based on the country
             If Not elem Is Nothing Then
 
-                For Each kidNode In elem
+                For Each adNode In elem
                     ' store these values
-                    If giCountry = CInt(GetElementInteger(kidNode, "Country", 1)) Then
+                    If giCountry = CInt(GetElementInteger(adNode, "Country", 1)) Then
                         bFoundCountryPriority = True
                         Exit For
                     End If
-                Next kidNode
+                Next adNode
             End If
 
             If Not bFoundCountryPriority Then giCountry = Country.US_CANADA
             ' Add other countries as well
             If Not elem Is Nothing Then
-                For Each kidNode In elem
+                For Each adNode In elem
                     ' store these values
-                    Dim sURL As String = GetElementString(kidNode, "URL", "")
-                    Dim sImage As String = GetElementString(kidNode, "Image", "")
-                    Dim iCountry As Integer = GetElementInteger(kidNode, "Country", 1)
+                    Dim sURL As String = GetElementString(adNode, "URL", "")
+                    Dim sImage As String = GetElementString(adNode, "Image", "")
+                    Dim iCountry As Integer = GetElementInteger(adNode, "Country", 1)
                     If giCountry = iCountry Then
                         colAdsToShow.Add(sURL, sImage, iCountry)
                     End If
-                Next kidNode
+                Next adNode
             End If
             colAdsToShow.Loading = False
 

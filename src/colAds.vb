@@ -115,8 +115,8 @@ Public Class colAds
         Return False
     End Function
     Public Sub NextAd()
-        Dim bNotShowingAds As Boolean
-        Dim bBlnOnePass As Boolean
+        Dim bFoundCountryAd As Boolean
+        Dim bCycledAroundCollection As Boolean
         Try
             ' With no ad there is nothing to show, so mCurrentAd stays 0.
             If mCol.Count = 0 Then Exit Sub
@@ -124,21 +124,21 @@ Public Class colAds
             If mCurrentAd = 0 Then
                 mCurrentAd = 1
             Else
-                bNotShowingAds = False
-                bBlnOnePass = False
+                bFoundCountryAd = False
+                bCycledAroundCollection = False
 
                 ' Lookups go through colAdsToShow, so the country check only follows mCurrentAd
                 ' when this runs on that instance.
-                While bNotShowingAds = False
+                While bFoundCountryAd = False
                     mCurrentAd += 1
                     If mCurrentAd > mCol.Count Then
                         mCurrentAd = 1
                         ' A second wrap means no ad matched giCountry, so rotation falls back to
                         ' the first ad.
-                        If bBlnOnePass Then mCurrentAd = 1 : Exit While
-                        bBlnOnePass = True
+                        If bCycledAroundCollection Then mCurrentAd = 1 : Exit While
+                        bCycledAroundCollection = True
                     End If
-                    If colAdsToShow.Item(colAdsToShow.mCurrentAd).Country = giCountry Then bNotShowingAds = True
+                    If colAdsToShow.Item(colAdsToShow.mCurrentAd).Country = giCountry Then bFoundCountryAd = True
                 End While
             End If
 

@@ -110,7 +110,7 @@ Public Class colPeople
         Return False
     End Function
     Public Sub NextKidsTurn()
-        Dim abStartedWithActiveUser As Boolean 'We need to make sure that when scanningt for the next active user we are not in a loop
+        Dim abFoundActiveUser As Boolean 'We need to make sure that when scanningt for the next active user we are not in a loop
         Dim abCycledAroundCollection As Boolean
         Try
 
@@ -119,11 +119,11 @@ Public Class colPeople
                 ' The first call takes the first child even if that child is inactive.
                 mCurrentPerson = 1
             Else
-                abStartedWithActiveUser = False
+                abFoundActiveUser = False
                 abCycledAroundCollection = False
                 ' Lookups go through colKids, so the Active check only follows mCurrentPerson when
                 ' this runs on that instance.
-                While abStartedWithActiveUser = False
+                While abFoundActiveUser = False
                     mCurrentPerson = mCurrentPerson + 1
                     If mCurrentPerson > mCol.Count Then
 
@@ -133,7 +133,7 @@ Public Class colPeople
                         If abCycledAroundCollection Then mCurrentPerson = 1 : Exit While
                         abCycledAroundCollection = True
                     End If
-                    If colKids.Item(colKids.mCurrentPerson).Active Then abStartedWithActiveUser = True
+                    If colKids.Item(colKids.mCurrentPerson).Active Then abFoundActiveUser = True
                 End While
             End If
 
