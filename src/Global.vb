@@ -238,10 +238,10 @@ Module [Global]
 
             Try
                 gsPassword = GetElementString(elem, "Password", "")
-                gbUsePassword = CBool(CStr(GetElementString(elem, "UsePassword", "")))
-                gbCheckForUpdate = CBool(CStr(GetElementString(elem, "CheckForUpdate", "")))
-                gdecLastUpdateShownToUser = CDec(CStr(GetElementString(elem, "LastUpdateShownToUser", "")))
-                gbDontWarnAboutUpdateAgain = CBool(CStr(GetElementString(elem, "DontWarnAboutUpdateAgain", "")))
+                gbUsePassword = CBool(GetElementString(elem, "UsePassword", ""))
+                gbCheckForUpdate = CBool(GetElementString(elem, "CheckForUpdate", ""))
+                gdecLastUpdateShownToUser = CDec(GetElementString(elem, "LastUpdateShownToUser", ""))
+                gbDontWarnAboutUpdateAgain = CBool(GetElementString(elem, "DontWarnAboutUpdateAgain", ""))
             Catch ex As Exception
                 If gbDebugging Then MsgBox("Error loading General settings in LoadConfig : " & vbCrLf & ex.Message & vbCrLf & ex.StackTrace)
             End Try
@@ -307,7 +307,7 @@ Module [Global]
 
                 For Each adNode In elem
                     ' store these values
-                    If giCountry = CInt(GetElementInteger(adNode, "Country", 1)) Then
+                    If giCountry = GetElementInteger(adNode, "Country", 1) Then
                         bFoundCountryPriority = True
                         Exit For
                     End If
@@ -652,7 +652,7 @@ Module [Global]
             If Len(Trim(sDownloadVersion)) > 0 Then
 
                 Dim sVersion() As String = Application.ProductVersion.Split(".")
-                dcurrentversion = CDec(Val(sVersion(0).ToString & "." & sVersion(1).ToString))
+                dcurrentversion = CDec(Val(sVersion(0) & "." & sVersion(1)))
                 dDownloadVersion = CDec(Val(sDownloadVersion))
                 If dcurrentversion < dDownloadVersion Then
                     If Not gbDontWarnAboutUpdateAgain Or Not gdecLastUpdateShownToUser >= dDownloadVersion Then
