@@ -183,12 +183,9 @@ Module [Global]
             Loop
             fReader.Close()
             Decryptor.Close()
-            ' This reads the memory stream to a byte array
+            ' This reads the decrypted bytes in the memory stream as text
             ms.Flush()
-            Dim RtnString As New System.Text.StringBuilder()
-            Dim FileContent As Byte() = ms.ToArray()
-            RtnString.Append(New StreamReader(New MemoryStream(FileContent)).ReadToEnd())
-            FileContents = RtnString.ToString()
+            FileContents = New StreamReader(New MemoryStream(ms.ToArray())).ReadToEnd()
         Else
             Dim sr As New StreamReader(FileName)
             FileContents = sr.ReadToEnd()

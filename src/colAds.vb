@@ -86,9 +86,7 @@ Public Class colAds
             Try
                 Dim obj As AD
                 Dim i As Integer
-                Dim iIndex As Integer
-                iIndex = index
-                For i = 1 To iIndex
+                For i = 1 To index
                     obj = mCol.Item(i)
                 Next
                 Return obj

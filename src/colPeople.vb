@@ -80,9 +80,7 @@ Public Class colPeople
             Try
                 Dim obj As Person
                 Dim i As Integer
-                Dim iIndex As Integer
-                iIndex = index
-                For i = 1 To iIndex
+                For i = 1 To index
                     obj = mCol.Item(i)
                 Next
                 Return obj
