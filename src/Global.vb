@@ -304,7 +304,7 @@ Module [Global]
 
                 For Each adNode In elem
                     ' store these values
-                    If giCountry = GetElementInteger(adNode, "Country", 1) Then
+                    If giCountry = GetElementInteger(adNode, "Country", Country.US_CANADA) Then
                         bFoundCountryPriority = True
                         Exit For
                     End If
@@ -318,7 +318,7 @@ Module [Global]
                     ' store these values
                     Dim sURL As String = GetElementString(adNode, "URL", "")
                     Dim sImage As String = GetElementString(adNode, "Image", "")
-                    Dim iCountry As Integer = GetElementInteger(adNode, "Country", 1)
+                    Dim iCountry As Integer = GetElementInteger(adNode, "Country", Country.US_CANADA)
                     If giCountry = iCountry Then
                         colAdsToShow.Add(sURL, sImage, iCountry)
                     End If
@@ -348,7 +348,7 @@ Module [Global]
         Dim Days2 As Double
         Dim Weeks2 As Double
 
-        If Seconds > 2147483647 Or Level > 5 Or Len(delimiter) > 1 Then Return 0
+        If Seconds > Integer.MaxValue Or Level > 5 Or Len(delimiter) > 1 Then Return 0
         Minutes = Seconds \ 60
         Hours = Minutes \ 60
         Days = Hours \ 24

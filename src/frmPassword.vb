@@ -57,9 +57,9 @@ Public Class frmPassword
                 End If
             Case Asc("A") To Asc("Z") 'Allow uppercase A to Z
             Case Keys.NumPad0 To Keys.NumPad9 'Allow the number pad's 0 to 9
-            Case 8 'back space
-            Case 46 'Del
-            Case 16 'shift
+            Case Keys.Back
+            Case Keys.Delete
+            Case Keys.ShiftKey
             Case Else
                 System.Console.WriteLine("Canceling key press")
                 e.SuppressKeyPress = True
